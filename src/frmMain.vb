@@ -82,17 +82,17 @@ Public Class frmMain
 
 #Region "Search"
     Public Function TitleOfName(ByVal strName As String) As String
-        ' Text after the last backslash. Example: "C:\proj\a.txt" gives "a.txt". With no
-        ' backslash, the whole string is returned.
-        Dim strTitle As String = Microsoft.VisualBasic.Right(strName, Len(strName) - InStrRev(strName, "\"))
+        ' Text after the last path separator (the backslash on Windows). Example: "C:\proj\a.txt"
+        ' gives "a.txt". With no separator, the whole string is returned.
+        Dim strTitle As String = Microsoft.VisualBasic.Right(strName, Len(strName) - InStrRev(strName, IO.Path.DirectorySeparatorChar))
         Return strTitle
     End Function
 
     Public Function PathOfName(ByVal strName As String) As String
-        ' Text before the last backslash, without it. Example: "C:\proj\a.txt" gives "C:\proj",
-        ' and "C:\a.txt" gives "C:". With no backslash, the result is "".
-        Dim strPath As String = Microsoft.VisualBasic.Left(strName, InStrRev(strName, "\"))
-        If Microsoft.VisualBasic.Right(strPath, 1) = "\" Then strPath = Microsoft.VisualBasic.Left(strPath, Len(strPath) - 1)
+        ' Text before the last path separator, without it. Example: "C:\proj\a.txt" gives "C:\proj",
+        ' and "C:\a.txt" gives "C:". With no separator, the result is "".
+        Dim strPath As String = Microsoft.VisualBasic.Left(strName, InStrRev(strName, IO.Path.DirectorySeparatorChar))
+        If Microsoft.VisualBasic.Right(strPath, 1) = IO.Path.DirectorySeparatorChar Then strPath = Microsoft.VisualBasic.Left(strPath, Len(strPath) - 1)
         Return strPath
     End Function
 
@@ -195,12 +195,12 @@ Public Class frmMain
                 If IsIn Then
                     If Not Results(UBound(Results)) = "" Then ReDim Preserve Results(UBound(Results) + 1)
                     Results(UBound(Results)) = mainDB.Files(fStrings)
-                    ListView1.Items.Add(mainDB.Files(fStrings), lTitle, Nothing)
+                    ListView1.Items.Add(mainDB.Files(fStrings), lTitle, -1)
                     Dim strIn As Object
                     ' Parent folder name for the second column. Example: "C:\proj\src\main.vb"
                     ' gives "C:\proj\src", then "src".
-                    strIn = Microsoft.VisualBasic.Left(mainDB.Files(fStrings), InStrRev(mainDB.Files(fStrings), "\") - 1)
-                    strIn = Microsoft.VisualBasic.Right(strIn, Len(strIn) - InStrRev(strIn, "\"))
+                    strIn = Microsoft.VisualBasic.Left(mainDB.Files(fStrings), InStrRev(mainDB.Files(fStrings), IO.Path.DirectorySeparatorChar) - 1)
+                    strIn = Microsoft.VisualBasic.Right(strIn, Len(strIn) - InStrRev(strIn, IO.Path.DirectorySeparatorChar))
                     ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(strIn)
                     x = x + 1
                 End If
@@ -227,16 +227,16 @@ Public Class frmMain
                             ' terms must then match at or after it, so terms count only in order.
                             ' Example: "proj lib" matches "c:\proj\src\lib", but "lib proj" does
                             ' not.
-                            lStr = Microsoft.VisualBasic.Right(lStr, Len((lStr)) - InStrRev(lStr, "\", InStr(1, lStr, fStrings(iii))))
+                            lStr = Microsoft.VisualBasic.Right(lStr, Len((lStr)) - InStrRev(lStr, IO.Path.DirectorySeparatorChar, InStr(1, lStr, fStrings(iii))))
                         End If
                     Next
                     If IsIn Then
                         If Not Results(UBound(Results)) = "" Then ReDim Preserve Results(UBound(Results) + 1)
                         Results(UBound(Results)) = mainDB.Directorys(Str)
-                        ListView1.Items.Add(mainDB.Directorys(Str), Microsoft.VisualBasic.Right(mainDB.Directorys(Str), Len(mainDB.Directorys(Str)) - InStrRev(mainDB.Directorys(Str), "\")), Nothing)
+                        ListView1.Items.Add(mainDB.Directorys(Str), Microsoft.VisualBasic.Right(mainDB.Directorys(Str), Len(mainDB.Directorys(Str)) - InStrRev(mainDB.Directorys(Str), IO.Path.DirectorySeparatorChar)), -1)
                         Dim strIn As Object
-                        strIn = Microsoft.VisualBasic.Left(mainDB.Directorys(Str), InStrRev(mainDB.Directorys(Str), "\") - 1)
-                        strIn = Microsoft.VisualBasic.Right(strIn, Len((strIn)) - InStrRev(strIn, "\"))
+                        strIn = Microsoft.VisualBasic.Left(mainDB.Directorys(Str), InStrRev(mainDB.Directorys(Str), IO.Path.DirectorySeparatorChar) - 1)
+                        strIn = Microsoft.VisualBasic.Right(strIn, Len((strIn)) - InStrRev(strIn, IO.Path.DirectorySeparatorChar))
                         ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(strIn)
                         x = x + 1
                     End If
@@ -320,8 +320,8 @@ Public Class frmMain
             Dim fPath As String
             fPath = ListView1.SelectedItems(0).Name
             ' The colon is replaced so the drive letter does not switch the search into file mode.
-            ' The trailing "\ " starts a new term for the user's next word.
-            If My.Computer.FileSystem.DirectoryExists(fPath) Then TextBox1.Text = Replace(fPath, ":", " ") & "\ " : TextBox1.Focus() : TextBox1.SelectionStart = TextBox1.Text.Length
+            ' The trailing separator and space ("\ " on Windows) start a new term for the user's next word.
+            If My.Computer.FileSystem.DirectoryExists(fPath) Then TextBox1.Text = Replace(fPath, ":", " ") & IO.Path.DirectorySeparatorChar & " " : TextBox1.Focus() : TextBox1.SelectionStart = TextBox1.Text.Length
         Catch : End Try
     End Sub
 #End Region
