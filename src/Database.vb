@@ -60,12 +60,12 @@ Public Class Database
         ReDim Preserve Files(k - 1)
     End Sub
     Public Sub AddElementDir(ByVal Name As String)
-        ReDim Preserve Directorys(UBound(Directorys) + 1)
         Directorys(UBound(Directorys)) = Name
+        ReDim Preserve Directorys(UBound(Directorys) + 1)
     End Sub
     Public Sub AddElementFile(ByVal Name As String)
-        ReDim Preserve Files(UBound(Files) + 1)
         Files(UBound(Files)) = Name
+        ReDim Preserve Files(UBound(Files) + 1)
     End Sub
     Public Sub EditDirectory(ByVal Name As String, ByVal NewName As String)
         Dim i As Integer
@@ -116,7 +116,7 @@ Public Class Database
                 k = k + 1
                 ' Subfolder entries are appended past this level's reserved block, so the
                 ' remaining slots of this loop are not overwritten.
-                AddDir(DirArray(i), label, IncludeSubDirs)
+                If IncludeSubDirs Then AddDir(DirArray(i), label, IncludeSubDirs)
             Next
         Catch
         End Try

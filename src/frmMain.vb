@@ -105,12 +105,12 @@ Public Class frmMain
             ListView1.Focus()
             ' Selects the first result if nothing is selected, so keyboard navigation has a
             ' starting item.
-            If ListView1.SelectedItems.Count = 0 Then ListView1.Items(0).Selected = True
-        ElseIf e.KeyCode = Keys.Enter Then
+            If ListView1.SelectedItems.Count = 0 And ListView1.Items.Count > 0 Then ListView1.Items(0).Selected = True
+        ElseIf e.KeyCode = Keys.Enter And ListView1.Items.Count > 0 Then
             ListView1.Items(0).Selected = True
             ListView1.SelectedItems(0).EnsureVisible()
             ListView1_DoubleClick(Nothing, Nothing)
-        ElseIf e.KeyCode = Keys.Right And TextBox1.SelectionStart = TextBox1.Text.Length Then
+        ElseIf e.KeyCode = Keys.Right And TextBox1.SelectionStart = TextBox1.Text.Length And ListView1.Items.Count > 0 Then
             ListView1.Items(0).Selected = True
             SearchSelected()
         End If
@@ -300,6 +300,7 @@ Public Class frmMain
 #Region "ListView"
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         Dim fPath As String
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
         ' Item Name holds the full path. Folders and files are both passed to the shell to open.
         fPath = ListView1.SelectedItems(0).Name
         System.Diagnostics.Process.Start(fPath)

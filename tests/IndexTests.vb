@@ -6,6 +6,9 @@ Public Class IndexTests
         Dim db As New Database()
         db.Clear()
         db.AddDir(tree, Nothing)
+        ' A file that the watcher adds is kept when the next folder is indexed.
+        db.AddElementFile(Path.Combine(tree, "neu.txt"))
+        db.AddDir(TestTree.Make("x.txt"), Nothing)
         db.Save(Path.Combine(tree, "Dirs.db"), Path.Combine(tree, "Files.db"))
 
         Dim loaded As New Database()
@@ -14,6 +17,7 @@ Public Class IndexTests
         Assert.Equal(Join(db.Directorys, "|"), Join(loaded.Directorys, "|"))
         Assert.Equal(Join(db.Files, "|"), Join(loaded.Files, "|"))
         Assert.Contains(Path.Combine(tree, "a", "b", "c.txt"), loaded.Files)
+        Assert.Contains(Path.Combine(tree, "neu.txt"), loaded.Files)
 
         ' Before the first save there are no files: the index is empty, as Clear leaves it.
         loaded.Load(Path.Combine(tree, "none.db"), Path.Combine(tree, "none.db"))

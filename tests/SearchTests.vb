@@ -16,6 +16,27 @@ Public Class SearchTests
         Return main.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.Name).ToArray()
     End Function
 
+    ''' <summary>
+    ''' Presses key as the user does, through the handler that frmMain wires to the control's KeyDown.
+    ''' </summary>
+    Private Sub Press(ByVal handler As String, ByVal key As Keys)
+        GetType(frmMain).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Nothing, New KeyEventArgs(key)})
+    End Sub
+
+    <Fact>
+    Public Sub KeysWithoutAResultToActOnDoNothing()
+        Index("proj/")
+        main.TextBox1.Text = "zzz"
+        main.TextBox1.SelectionStart = main.TextBox1.Text.Length
+        For Each key As Keys In {Keys.Enter, Keys.Down, Keys.Right}
+            Press("TextBox1_KeyDown", key)
+        Next
+        ' Results are listed, but none is selected.
+        main.TextBox1.Text = "proj"
+        Press("ListView1_KeyDown", Keys.Enter)
+        Assert.Equal("proj", main.TextBox1.Text)
+    End Sub
+
     <Fact>
     Public Sub FolderTermsMatchInPathOrderUpToAHundred()
         Dim names As New List(Of String) From {"proj/src/lib/", "lib/tools/"}
