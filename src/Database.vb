@@ -7,30 +7,20 @@ Public Class Database
     Public Files() As String
 
     Public Sub Load(ByVal filename_dir As String, ByVal filename_file As String)
-        Dim FileLen As Integer
-        Dim SplitDirs As New Collection
-        Dim SplitFiles As New Collection
         Clear()
         Try
             ' A missing or unreadable file leaves the array as Clear left it.
-            FileLen = Microsoft.VisualBasic.FileLen(filename_dir)
-            Dim pos As Integer = 0
             Dim sr As New System.IO.StreamReader(filename_dir)
-            Dim strFileInStr As String = sr.ReadToEnd()
-            Directorys = Split(strFileInStr, vbNewLine)
+            Directorys = Split(sr.ReadToEnd(), vbNewLine)
             sr.Close()
         Catch ex As Exception
         End Try
         Try
-            FileLen = Microsoft.VisualBasic.FileLen(filename_file)
-            Dim pos As Integer = 0
             Dim sr As New System.IO.StreamReader(filename_file)
-            Dim strFileInStr As String = sr.ReadToEnd()
-            Files = Split(strFileInStr, vbNewLine)
+            Files = Split(sr.ReadToEnd(), vbNewLine)
             sr.Close()
         Catch ex As Exception
         End Try
-        Dim sr1 As System.IO.StreamReader = Nothing
     End Sub
 
     Public Sub RemoveDirectory(ByVal Name As String)
