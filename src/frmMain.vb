@@ -84,8 +84,7 @@ Public Class frmMain
     Public Function TitleOfName(ByVal strName As String) As String
         ' Text after the last path separator (the backslash on Windows). Example: "C:\proj\a.txt"
         ' gives "a.txt". With no separator, the whole string is returned.
-        Dim strTitle As String = Microsoft.VisualBasic.Right(strName, Len(strName) - InStrRev(strName, IO.Path.DirectorySeparatorChar))
-        Return strTitle
+        Return Microsoft.VisualBasic.Right(strName, Len(strName) - InStrRev(strName, IO.Path.DirectorySeparatorChar))
     End Function
 
     Public Function PathOfName(ByVal strName As String) As String
@@ -135,7 +134,6 @@ Public Class frmMain
 
         SearchThread.IsBackground = True
         SearchThread.SetApartmentState(Threading.ApartmentState.STA)
-        SearchThread.TrySetApartmentState(Threading.ApartmentState.STA)
 
         SearchThread.Start()
     End Sub
@@ -148,7 +146,6 @@ Public Class frmMain
 
         Dim fStrings As Object
         Dim iii As Object
-        Dim SearchInFiles As Object
 
         ListView1.Items.Clear()
 
@@ -157,7 +154,6 @@ Public Class frmMain
         ' "C:\proj\src\main.vb". An empty side splits to one empty term, which InStr finds in any
         ' string.
         If InStr(1, strSearchString, ":") > 0 Then 'if we are searching in files
-            SearchInFiles = True
             PictureBox1.Image = ImageList1.Images("documents")
             Dim strPath As Object
             Dim strTitle As Object
@@ -208,13 +204,10 @@ Public Class frmMain
                 If x > 99 Then Exit Sub
             Next
         Else '  if we are searching in folders 
-            SearchInFiles = False
             PictureBox1.Image = ImageList1.Images("folders")
             Dim Str As Object
-            Dim strTemp As Object
             Dim IsIn As Boolean
-            strTemp = LCase(Trim(strSearchString))
-            fStrings = Split(strTemp, " ")
+            fStrings = Split(LCase(Trim(strSearchString)), " ")
             If IsArray(fStrings) Then
                 For Str = LBound(mainDB.Directorys) To UBound(mainDB.Directorys)
                     Dim lStr As String = LCase(mainDB.Directorys(Str))
@@ -227,7 +220,7 @@ Public Class frmMain
                             ' terms must then match at or after it, so terms count only in order.
                             ' Example: "proj lib" matches "c:\proj\src\lib", but "lib proj" does
                             ' not.
-                            lStr = Microsoft.VisualBasic.Right(lStr, Len((lStr)) - InStrRev(lStr, IO.Path.DirectorySeparatorChar, InStr(1, lStr, fStrings(iii))))
+                            lStr = Microsoft.VisualBasic.Right(lStr, Len(lStr) - InStrRev(lStr, IO.Path.DirectorySeparatorChar, InStr(1, lStr, fStrings(iii))))
                         End If
                     Next
                     If IsIn Then
@@ -236,7 +229,7 @@ Public Class frmMain
                         ListView1.Items.Add(mainDB.Directorys(Str), Microsoft.VisualBasic.Right(mainDB.Directorys(Str), Len(mainDB.Directorys(Str)) - InStrRev(mainDB.Directorys(Str), IO.Path.DirectorySeparatorChar)), -1)
                         Dim strIn As Object
                         strIn = Microsoft.VisualBasic.Left(mainDB.Directorys(Str), InStrRev(mainDB.Directorys(Str), IO.Path.DirectorySeparatorChar) - 1)
-                        strIn = Microsoft.VisualBasic.Right(strIn, Len((strIn)) - InStrRev(strIn, IO.Path.DirectorySeparatorChar))
+                        strIn = Microsoft.VisualBasic.Right(strIn, Len(strIn) - InStrRev(strIn, IO.Path.DirectorySeparatorChar))
                         ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(strIn)
                         x = x + 1
                     End If
