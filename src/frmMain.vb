@@ -145,7 +145,7 @@ Public Class frmMain
         Dim x As Long = 0
 
         Dim fStrings As Object
-        Dim iii As Object
+        Dim termIndex As Object
 
         ListView1.Items.Clear()
 
@@ -178,13 +178,13 @@ Public Class frmMain
 
                 IsIn = True
 
-                For iii = LBound(arrPath) To UBound(arrPath)
-                    If InStr(1, lPath, arrPath(iii)) = 0 Then IsIn = False : Exit For
+                For termIndex = LBound(arrPath) To UBound(arrPath)
+                    If InStr(1, lPath, arrPath(termIndex)) = 0 Then IsIn = False : Exit For
                 Next
 
                 If IsIn Then
-                    For iii = LBound(arrTitle) To UBound(arrTitle)
-                        If InStr(1, lTitle, arrTitle(iii)) = 0 Then IsIn = False : Exit For
+                    For termIndex = LBound(arrTitle) To UBound(arrTitle)
+                        If InStr(1, lTitle, arrTitle(termIndex)) = 0 Then IsIn = False : Exit For
                     Next
                 End If
 
@@ -205,30 +205,30 @@ Public Class frmMain
             Next
         Else '  if we are searching in folders 
             PictureBox1.Image = ImageList1.Images("folders")
-            Dim Str As Object
+            Dim dirIndex As Object
             Dim IsIn As Boolean
             fStrings = Split(LCase(Trim(strSearchString)), " ")
             If IsArray(fStrings) Then
-                For Str = LBound(mainDB.Directorys) To UBound(mainDB.Directorys)
-                    Dim lStr As String = LCase(mainDB.Directorys(Str))
+                For dirIndex = LBound(mainDB.Directorys) To UBound(mainDB.Directorys)
+                    Dim lStr As String = LCase(mainDB.Directorys(dirIndex))
                     IsIn = True
-                    For iii = LBound(fStrings) To UBound(fStrings)
-                        If InStr(1, lStr, fStrings(iii)) = 0 Then
+                    For termIndex = LBound(fStrings) To UBound(fStrings)
+                        If InStr(1, lStr, fStrings(termIndex)) = 0 Then
                             IsIn = False
                         Else
                             ' Cuts lStr to start at the path segment holding the match. Later
                             ' terms must then match at or after it, so terms count only in order.
                             ' Example: "proj lib" matches "c:\proj\src\lib", but "lib proj" does
                             ' not.
-                            lStr = Microsoft.VisualBasic.Right(lStr, Len(lStr) - InStrRev(lStr, IO.Path.DirectorySeparatorChar, InStr(1, lStr, fStrings(iii))))
+                            lStr = Microsoft.VisualBasic.Right(lStr, Len(lStr) - InStrRev(lStr, IO.Path.DirectorySeparatorChar, InStr(1, lStr, fStrings(termIndex))))
                         End If
                     Next
                     If IsIn Then
                         If Not Results(UBound(Results)) = "" Then ReDim Preserve Results(UBound(Results) + 1)
-                        Results(UBound(Results)) = mainDB.Directorys(Str)
-                        ListView1.Items.Add(mainDB.Directorys(Str), Microsoft.VisualBasic.Right(mainDB.Directorys(Str), Len(mainDB.Directorys(Str)) - InStrRev(mainDB.Directorys(Str), IO.Path.DirectorySeparatorChar)), -1)
+                        Results(UBound(Results)) = mainDB.Directorys(dirIndex)
+                        ListView1.Items.Add(mainDB.Directorys(dirIndex), Microsoft.VisualBasic.Right(mainDB.Directorys(dirIndex), Len(mainDB.Directorys(dirIndex)) - InStrRev(mainDB.Directorys(dirIndex), IO.Path.DirectorySeparatorChar)), -1)
                         Dim strIn As Object
-                        strIn = Microsoft.VisualBasic.Left(mainDB.Directorys(Str), InStrRev(mainDB.Directorys(Str), IO.Path.DirectorySeparatorChar) - 1)
+                        strIn = Microsoft.VisualBasic.Left(mainDB.Directorys(dirIndex), InStrRev(mainDB.Directorys(dirIndex), IO.Path.DirectorySeparatorChar) - 1)
                         strIn = Microsoft.VisualBasic.Right(strIn, Len(strIn) - InStrRev(strIn, IO.Path.DirectorySeparatorChar))
                         ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(strIn)
                         x = x + 1
@@ -264,8 +264,8 @@ Public Class frmMain
     ''' in state 1 or 2, the sequence resets to 0.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim ctrlKey As Integer = GetAsyncKeyState(17)    ' Strg 
-        Dim altKey As Integer = GetAsyncKeyState(18)    ' Alt 
+        Dim ctrlKey As Integer = GetAsyncKeyState(Keys.ControlKey)    ' Strg 
+        Dim altKey As Integer = GetAsyncKeyState(Keys.Menu)    ' Alt 
         ' Starts as Nothing, which Case 0 matches on the first tick.
         Static iCtrl As Object
 
